@@ -31,6 +31,7 @@ Public Class FrmMain
         ' quits before the timer is armed.
         If My.Settings.FTPPass.Length = 0 Then
             If frmSettings.ShowDialog() = DialogResult.Cancel Then
+                _forceClose = True
                 Application.Exit()
                 Return
             End If
@@ -187,6 +188,8 @@ Public Class FrmMain
         ' hides the form to the tray.
         If Not _forceClose Then
             Me.WindowState = FormWindowState.Minimized
+            ' Mono raises no Resize when the state changes, so the form is sent to the tray here too.
+            ResizeWindow()
             e.Cancel = True
         Else
             Me.notifyIcon.Visible = False

@@ -52,7 +52,6 @@ Partial Class frmSettings
         '
         'btOK
         '
-        Me.btOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btOK.Location = New System.Drawing.Point(433, 475)
         Me.btOK.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
         Me.btOK.Name = "btOK"
