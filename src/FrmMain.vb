@@ -189,7 +189,8 @@ Public Class FrmMain
         If Not _forceClose Then
             Me.WindowState = FormWindowState.Minimized
             ' Mono raises no Resize when the state changes, so the form is sent to the tray here too.
-            ResizeWindow()
+            Me.Hide()
+            notifyIcon.Visible = True
             e.Cancel = True
         Else
             Me.notifyIcon.Visible = False
