@@ -184,11 +184,10 @@ Public Class FrmMain
 
 
     Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' Unless an exit or session end was requested, closing only minimises, and Resize then
-        ' hides the form to the tray.
+        ' Unless an exit or session end was requested, closing only minimises and hides the form to
+        ' the tray, here rather than in Resize, which Mono does not raise for a change of state.
         If Not _forceClose Then
             Me.WindowState = FormWindowState.Minimized
-            ' Mono raises no Resize when the state changes, so the form is sent to the tray here too.
             Me.Hide()
             notifyIcon.Visible = True
             e.Cancel = True
