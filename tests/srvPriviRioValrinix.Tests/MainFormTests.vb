@@ -18,6 +18,23 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub First_run_without_password_quits_when_the_settings_are_cancelled()
+        Configure()
+        Settings.FTPPass = ""
+        Dim main As New FrmMain()
+        Answering(Sub(f) DirectCast(f, frmSettings).btCancel.PerformClick(),
+                  Sub()
+                      Try
+                          main.Show()
+                      Catch ex As ObjectDisposedException
+                          ' Show goes on with the form that its Load has closed, as the program's message loop does.
+                      End Try
+                  End Sub)
+        Assert.True(main.IsDisposed)
+        Assert.DoesNotContain("Serveur démarré", Log(main))
+    End Sub
+
+    <Fact>
     Public Sub Settings_reject_a_bad_hour_and_keep_the_dialog_open_then_save_a_good_one()
         Configure()
         Using main As FrmMain = StartMain()
