@@ -22,9 +22,8 @@ Namespace My
 
         Public Overloads Sub DownloadFile(address As String, destinationFileName As String, userName As String, password As String,
                                           showUI As Boolean, connectionTimeout As Integer, overwrite As Boolean)
-            Dim target As String = destinationFileName.Replace("\"c, Path.DirectorySeparatorChar)
-            Directory.CreateDirectory(Path.GetDirectoryName(target))
-            MyBase.DownloadFile(address, target, userName, password, False, connectionTimeout, overwrite)
+            Directory.CreateDirectory(Path.GetDirectoryName(destinationFileName))
+            MyBase.DownloadFile(address, destinationFileName, userName, password, False, connectionTimeout, overwrite)
         End Sub
     End Class
 End Namespace
