@@ -5,7 +5,7 @@ Imports Syvoza.slTools
 Public Class FrmMain
 
     Private _forceClose As Boolean = False
-    Private WithEvents _timer1 As New Timer
+    Private WithEvents _exportTimer As New Timer
     ''' <summary>
     ''' Windows sends this message at logoff or shutdown; it sets _forceClose so Closing lets the
     ''' form close instead of cancelling and sending it to the tray.
@@ -53,8 +53,8 @@ Public Class FrmMain
         Dim targetTime As New TimeSpan(CInt(My.Settings.ExportTime), 0, 0)
         ' The timer fires once per run, and LaunchGeneration re-arms it. Example: ExportTime 6 at
         ' 07:30 gives tomorrow 06:00, so the interval is 22.5 h = 81,000,000 ms.
-        _timer1.Interval = CInt(MillisecondsToNextTargetTime(targetTime))
-        _timer1.Start()
+        _exportTimer.Interval = CInt(MillisecondsToNextTargetTime(targetTime))
+        _exportTimer.Start()
     End Sub
 
     Private Function MillisecondsToNextTargetTime(ByVal targetTime As TimeSpan) As Double
@@ -76,7 +76,7 @@ Public Class FrmMain
         End Using
     End Sub
 
-    Private Sub TimerTick() Handles _timer1.Tick
+    Private Sub TimerTick() Handles _exportTimer.Tick
 
         Dim dateGen As DateTime
         ' The date is truncated to midnight, so only the day is passed on; with
@@ -101,7 +101,7 @@ Public Class FrmMain
         AddOutput("Début de la génération des caisses du {0:d}", dateGen)
         ' Stopped during the export and restarted afterwards so the next interval is computed from
         ' the current time rather than repeating the old interval.
-        _timer1.Stop()
+        _exportTimer.Stop()
         If Not CaisseExport.Generate(dateGen, errMess) Then
             AddOutput("ERREUR RENCONTREE !")
             AddOutput(errMess)
@@ -227,7 +227,7 @@ Public Class FrmMain
     Private Sub mnuTraySettings_Click(sender As Object, e As EventArgs) Handles mnuTraySettings.Click
         ' The timer is stopped while settings change and re-armed so a new ExportTime takes
         ' effect.
-        _timer1.Stop()
+        _exportTimer.Stop()
         frmSettings.ShowDialog()
         StartTimer()
     End Sub

@@ -35,9 +35,9 @@ Partial Class frmSettings
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.txtServerName = New System.Windows.Forms.TextBox()
         Me.dbName = New System.Windows.Forms.TextBox()
-        Me.chkransferFTP = New System.Windows.Forms.CheckBox()
+        Me.chkTransferFTP = New System.Windows.Forms.CheckBox()
         Me.rbPreviousDay = New System.Windows.Forms.RadioButton()
         Me.txtFTPPort = New System.Windows.Forms.TextBox()
         Me.txtFTPDirectory = New System.Windows.Forms.TextBox()
@@ -196,15 +196,15 @@ Partial Class frmSettings
         Me.Label8.TabIndex = 16
         Me.Label8.Text = "Port"
         '
-        'TextBox1
+        'txtServerName
         '
-        Me.TextBox1.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "ServerName", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.TextBox1.Location = New System.Drawing.Point(180, 21)
-        Me.TextBox1.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(216, 26)
-        Me.TextBox1.TabIndex = 19
-        Me.TextBox1.Text = My.MySettings.Default.ServerName
+        Me.txtServerName.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "ServerName", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtServerName.Location = New System.Drawing.Point(180, 21)
+        Me.txtServerName.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.txtServerName.Name = "txtServerName"
+        Me.txtServerName.Size = New System.Drawing.Size(216, 26)
+        Me.txtServerName.TabIndex = 19
+        Me.txtServerName.Text = My.MySettings.Default.ServerName
         '
         'dbName
         '
@@ -216,19 +216,19 @@ Partial Class frmSettings
         Me.dbName.TabIndex = 17
         Me.dbName.Text = My.MySettings.Default.DBName
         '
-        'chkransferFTP
+        'chkTransferFTP
         '
-        Me.chkransferFTP.AutoSize = True
-        Me.chkransferFTP.Checked = My.MySettings.Default.FTPTransfer
-        Me.chkransferFTP.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkransferFTP.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "FTPTransfer", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkransferFTP.Location = New System.Drawing.Point(17, 141)
-        Me.chkransferFTP.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
-        Me.chkransferFTP.Name = "chkransferFTP"
-        Me.chkransferFTP.Size = New System.Drawing.Size(232, 24)
-        Me.chkransferFTP.TabIndex = 15
-        Me.chkransferFTP.Text = "Transférer après génération"
-        Me.chkransferFTP.UseVisualStyleBackColor = True
+        Me.chkTransferFTP.AutoSize = True
+        Me.chkTransferFTP.Checked = My.MySettings.Default.FTPTransfer
+        Me.chkTransferFTP.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkTransferFTP.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "FTPTransfer", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.chkTransferFTP.Location = New System.Drawing.Point(17, 141)
+        Me.chkTransferFTP.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.chkTransferFTP.Name = "chkTransferFTP"
+        Me.chkTransferFTP.Size = New System.Drawing.Size(232, 24)
+        Me.chkTransferFTP.TabIndex = 15
+        Me.chkTransferFTP.Text = "Transférer après génération"
+        Me.chkTransferFTP.UseVisualStyleBackColor = True
         '
         'rbPreviousDay
         '
@@ -325,11 +325,11 @@ Partial Class frmSettings
         Me.CancelButton = Me.btCancel
         Me.ClientSize = New System.Drawing.Size(558, 530)
         Me.ControlBox = False
-        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.txtServerName)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.dbName)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.chkransferFTP)
+        Me.Controls.Add(Me.chkTransferFTP)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.txtHeure)
@@ -361,13 +361,13 @@ Partial Class frmSettings
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents chkCompress As System.Windows.Forms.CheckBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents chkransferFTP As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTransferFTP As System.Windows.Forms.CheckBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents rbPreviousDay As System.Windows.Forms.RadioButton
     Friend WithEvents rbSameDay As System.Windows.Forms.RadioButton
     Friend WithEvents dbName As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtServerName As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents txtFTPDirectory As System.Windows.Forms.TextBox
