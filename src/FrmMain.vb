@@ -50,7 +50,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub StartTimer()
-        Dim targetTime As New TimeSpan(CInt(My.Settings.ExportTime), 0, 0)
+        Dim targetTime As New TimeSpan(My.Settings.ExportTime, 0, 0)
         ' The timer fires once per run, and LaunchGeneration re-arms it. Example: ExportTime 6 at
         ' 07:30 gives tomorrow 06:00, so the interval is 22.5 h = 81,000,000 ms.
         _exportTimer.Interval = CInt(MillisecondsToNextTargetTime(targetTime))
@@ -82,13 +82,10 @@ Public Class FrmMain
         ' The date is truncated to midnight, so only the day is passed on; with
         ' TransferPreviousDay set, it is yesterday's date.
         If My.Settings.TransferPreviousDay Then
-            dateGen = Now
-            dateGen = dateGen.AddDays(-1)
-            dateGen = dateGen.Date
+            dateGen = Now.AddDays(-1).Date
 
         Else
-            dateGen = Now
-            dateGen = dateGen.Date
+            dateGen = Now.Date
         End If
 
         LaunchGeneration(dateGen)
@@ -119,8 +116,8 @@ Public Class FrmMain
         txtOutput.Text &= String.Format("{0:f} - {1}" & vbCrLf, Now, str)
     End Sub
 
-    Public Sub AddOutput(formatStr As String, ParamArray Args() As [Object])
-        AddOutput(String.Format(formatStr, Args))
+    Public Sub AddOutput(formatStr As String, ParamArray args() As Object)
+        AddOutput(String.Format(formatStr, args))
     End Sub
 
     Private Sub ResizeWindow()
@@ -161,8 +158,7 @@ Public Class FrmMain
                     File.Delete(localURI)
                 Else
                     txtOutput.Text &= String.Format("{0:f} - Transfert de {1} réussi." & vbCrLf, Now, fileName)
-                    UpdateModule = True
-                    Return UpdateModule
+                    Return True
                 End If
             End If
         Catch ex As Exception
@@ -171,7 +167,7 @@ Public Class FrmMain
             If File.Exists(localURI) Then File.Delete(localURI)
         End Try
 
-        UpdateModule = False
+        Return False
     End Function
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
@@ -197,7 +193,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub frmMain_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        Call ResizeWindow()
+        ResizeWindow()
     End Sub
 
     Private Sub mnuTrayExit_Click(sender As Object, e As EventArgs) Handles mnuTrayExit.Click
